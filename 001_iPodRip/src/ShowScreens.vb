@@ -1,0 +1,5 @@
+Public Class ShowScreens
+    Sub showfiller()
+        Filler.Show()
+    End Sub
+End Class
