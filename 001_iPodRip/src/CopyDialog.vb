@@ -173,8 +173,11 @@ Public Class CopyDialog
         iTunes.iTunesObj.Quit()
         iTunes = Nothing
         PList = False
-        MainWindow.Visible = True
-        Me.Visible = False
+        ' The forms belong to the UI thread, so they are shown and hidden there.
+        Invoke(New DiHandler(Sub()
+                                 MainWindow.Visible = True
+                                 Me.Visible = False
+                             End Sub))
     End Sub
     Public Sub Display()
         BeginInvoke(New DiHandler(AddressOf Me.DisHandler))
@@ -456,7 +459,7 @@ Public Class CopyDialog
         ' The copy loop is finished with i, so it is reused here as the playlist index.
         i = 0
         While i <= PlayListNames.GetUpperBound(0)
-            ListArray = PlayLists.Item(i)
+            ListArray = PlayLists(i)
             iTunesPlist = iTunes.iTunesObj.CreatePlaylist(PlayListNames(i))
             Dim PTest As Integer
 

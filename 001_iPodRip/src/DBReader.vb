@@ -347,6 +347,12 @@ Public Class DBReader
                         ' the one kept.
                         If TrackName = Nothing Then
                             TrackName = Microsoft.VisualBasic.Mid(Info, 2)
+
+                            'if the last character of the title is 0, remove it
+                            EndCheck = Asc(Microsoft.VisualBasic.Right(TrackName, 1))
+                            If EndCheck = 0 Then
+                                TrackName = TrackName.Remove(TrackName.Length - 1, 1)
+                            End If
                         End If
                     Case 2
                         TrackPath = Microsoft.VisualBasic.Mid(Info, 2)

@@ -311,6 +311,7 @@ Partial Class MainScreen
         '
         'lstArtist
         '
+        Me.lstArtist.ForeColor = System.Drawing.SystemColors.WindowText
         Me.lstArtist.Location = New System.Drawing.Point(353, 97)
         Me.lstArtist.Name = "lstArtist"
         Me.lstArtist.Size = New System.Drawing.Size(214, 82)
@@ -318,6 +319,7 @@ Partial Class MainScreen
         '
         'lstGenre
         '
+        Me.lstGenre.ForeColor = System.Drawing.SystemColors.WindowText
         Me.lstGenre.Location = New System.Drawing.Point(140, 97)
         Me.lstGenre.Name = "lstGenre"
         Me.lstGenre.Size = New System.Drawing.Size(213, 82)
@@ -325,6 +327,7 @@ Partial Class MainScreen
         '
         'lstAlbum
         '
+        Me.lstAlbum.ForeColor = System.Drawing.SystemColors.WindowText
         Me.lstAlbum.Location = New System.Drawing.Point(567, 97)
         Me.lstAlbum.Name = "lstAlbum"
         Me.lstAlbum.Size = New System.Drawing.Size(213, 82)
@@ -434,6 +437,7 @@ Partial Class MainScreen
         '
         'lstPlaylists
         '
+        Me.lstPlaylists.ForeColor = System.Drawing.SystemColors.WindowText
         Me.lstPlaylists.Location = New System.Drawing.Point(13, 97)
         Me.lstPlaylists.Name = "lstPlaylists"
         Me.lstPlaylists.Size = New System.Drawing.Size(120, 433)

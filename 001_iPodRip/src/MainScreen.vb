@@ -55,6 +55,22 @@ Public Class MainScreen
         GlobalVariables.OnExists = CType(myreader.ReadLine, Integer)
         myreader.Close()
     End Sub
+    ''' <summary>
+    ''' Runs while the Filler dialog shows: reads the preferences, fills every list, then closes the
+    ''' dialog once its thread has shown it.
+    ''' </summary>
+    Public Sub LoadPrefs()
+        Reloadprefs()
+        FillList()
+        ListControl.FillGenre()
+        ListControl.FillArtist()
+        ListControl.FillAlbum()
+        Do Until Filler.Visible
+            Threading.Thread.Sleep(10)
+        Loop
+        Filler.Timer1.Enabled = False
+        Filler.Close()
+    End Sub
     Private Sub FillList()
         Dim i As Integer
         Dim AlternateColour As Boolean
