@@ -268,6 +268,13 @@ Public Class DBReader
             Findmhod()
             GetInfo()
             RemoveSpaces()
+
+            'if the last character of the name is 0, remove it
+            EndCheck = Asc(Microsoft.VisualBasic.Right(Info, 1))
+            If EndCheck = 0 Then
+                Info = Info.Remove(Info.Length - 1, 1)
+            End If
+
             ' The first playlist is given a fixed name. Other playlists drop the leading type
             ' digit.
             If i = 0 Then

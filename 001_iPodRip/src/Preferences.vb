@@ -50,6 +50,7 @@ Public Class Preferences
 
     Private Sub cmdChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChange.Click
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            PutPath = FolderBrowserDialog1.SelectedPath
             txtPutPath.Text = FolderBrowserDialog1.SelectedPath
             optOther.Checked = True
         End If
@@ -110,6 +111,9 @@ Public Class Preferences
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         DialogResult = Windows.Forms.DialogResult.Cancel
+        ' The choices took effect as they were clicked, so the saved ones are read back.
+        MainWindow.Reloadprefs()
+        PrepareForm()
     End Sub
 
     Public Sub PrepareForm()
@@ -132,22 +136,22 @@ Public Class Preferences
             ' A value outside 1 to 3 leaves every option in the group unchecked.
             Select Case GeneralPath
                 Case 1
-                    optDesktop.Select()
+                    optDesktop.Checked = True
                 Case 2
-                    optMusic.Select()
+                    optMusic.Checked = True
                 Case 3
-                    optOther.Select()
+                    optOther.Checked = True
             End Select
 
 
             DoubleClickAction = srpref.ReadLine
             Select Case DoubleClickAction
                 Case 1
-                    optImport.Select()
+                    optImport.Checked = True
                 Case 2
-                    optImportAll.Select()
+                    optImportAll.Checked = True
                 Case 3
-                    optPlaySong.Select()
+                    optPlaySong.Checked = True
 
             End Select
 

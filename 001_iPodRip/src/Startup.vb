@@ -42,7 +42,7 @@ Public Class StartUp
 
             If Valid = False Then
                 Me.Enabled = False
-                Kill.ShowDialog()
+                ShowKill()
                 Me.Visible = False
             Else
                 ShowHide = New Threading.Thread(AddressOf ShowMain)

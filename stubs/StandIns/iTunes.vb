@@ -71,12 +71,17 @@ Namespace iTunesLib
             Me.library = library
         End Sub
 
-        ''' <summary>Adds a file that exists, to the library too when this is a playlist.</summary>
+        ''' <summary>Adds a file that exists; a file new to the library goes into it too, and a file
+        ''' already there gives its track.</summary>
         Public Function AddFile(ByVal file As String) As IITOperationStatus
-            Dim track As New IITTrack With {.Location = Path.GetFullPath(file), .Name = Path.GetFileNameWithoutExtension(file)}
-            If Not IO.File.Exists(track.Location) Then Throw New FileNotFoundException("iTunes cannot add a missing file", file)
-            If library IsNot Nothing Then library.Tracks.Add(track)
-            AddTrack(track)
+            If Not IO.File.Exists(file) Then Throw New FileNotFoundException("iTunes cannot add a missing file", file)
+            Dim allTracks As List(Of IITTrack) = If(library, Me).Tracks
+            Dim track As IITTrack = allTracks.Find(Function(t) t.Location = Path.GetFullPath(file))
+            If track Is Nothing Then
+                track = New IITTrack With {.Location = Path.GetFullPath(file), .Name = Path.GetFileNameWithoutExtension(file)}
+                allTracks.Add(track)
+            End If
+            If library IsNot Nothing Then AddTrack(track)
             Dim status As New IITOperationStatus
             status.Tracks.Add(track)
             Return status
