@@ -11,7 +11,7 @@ Partial Class AboutMe
         MyBase.Dispose(disposing)
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents cmdOk As System.Windows.Forms.Button
 
     'Required by the Windows Form Designer
@@ -19,7 +19,7 @@ Partial Class AboutMe
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label
-        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel
+        Me.Label2 = New System.Windows.Forms.Label
         Me.cmdOk = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
@@ -33,16 +33,15 @@ Partial Class AboutMe
         Me.Label1.Text = "iPodRip for Windows"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
-        'LinkLabel1
+        'Label2
         '
-        Me.LinkLabel1.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.LinkLabel1.Location = New System.Drawing.Point(16, 56)
-        Me.LinkLabel1.Name = "LinkLabel1"
-        Me.LinkLabel1.Size = New System.Drawing.Size(360, 32)
-        Me.LinkLabel1.TabIndex = 1
-        Me.LinkLabel1.TabStop = True
-        Me.LinkLabel1.Text = "www.thevalvalix.com"
-        Me.LinkLabel1.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(16, 56)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(360, 32)
+        Me.Label2.TabIndex = 1
+        Me.Label2.Text = "www.thevalvalix.com"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
         'cmdOk
         '
@@ -58,7 +57,7 @@ Partial Class AboutMe
         Me.AutoScaleBaseSize = New System.Drawing.Size(6, 15)
         Me.ClientSize = New System.Drawing.Size(392, 161)
         Me.Controls.Add(Me.cmdOk)
-        Me.Controls.Add(Me.LinkLabel1)
+        Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
         Me.MaximizeBox = False
         Me.MinimizeBox = False
