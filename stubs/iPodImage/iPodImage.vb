@@ -36,6 +36,9 @@ Public Module iPodImage
             If line.StartsWith("song") Then songs.Add(fields) Else playlists.Add(fields)
         Next
 
+        ' The old link goes first: under MONO_IOMAP its name maps onto the database.
+        Dim link As String = Path.Combine(folder, drive & ":\iPod_Control\iTunes\iTunesDB")
+        File.Delete(link)
         Dim control As String = Path.Combine(folder, drive & ":", "iPod_Control")
         Directory.CreateDirectory(Path.Combine(control, "iTunes"))
         Directory.CreateDirectory(Path.Combine(control, "Music", "F00"))
@@ -99,8 +102,6 @@ Public Module iPodImage
         Put(mhbd, 20, 2)
         File.WriteAllBytes(Path.Combine(control, "iTunes", "iTunesDB"), mhbd)
 
-        Dim link As String = Path.Combine(folder, drive & ":\iPod_Control\iTunes\iTunesDB")
-        File.Delete(link)
         symlink(drive & ":/iPod_Control/iTunes/iTunesDB", link)
     End Sub
 

@@ -1,0 +1,74 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' One thread that pumps window messages, as the program's own UI thread does: the forms are made
+''' and driven there, while the test thread answers the message boxes that they show.
+''' </summary>
+Public Module Ui
+
+    Private pump As Control
+
+    ''' <summary>Runs a step on the UI thread, clicks the named button of each message box that
+    ''' shows meanwhile, and gives their messages.</summary>
+    Public Function Run(ByVal action As Action, ByVal ParamArray buttons() As String) As List(Of String)
+        If pump Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim thread As New Thread(Sub()
+                                         pump = New Control
+                                         pump.CreateControl()
+                                         ready.Set()
+                                         Application.Run()
+                                     End Sub)
+            thread.IsBackground = True
+            thread.SetApartmentState(ApartmentState.STA)
+            thread.Start()
+            ready.WaitOne()
+        End If
+        Dim failure As Exception = Nothing
+        Dim running As IAsyncResult = pump.BeginInvoke(New MethodInvoker(Sub()
+                                                                             Try
+                                                                                 action()
+                                                                             Catch ex As Exception
+                                                                                 failure = ex
+                                                                             End Try
+                                                                         End Sub))
+        Dim messages As New List(Of String)
+        For Each button As String In buttons
+            messages.Add(Answer(button, Function() failure IsNot Nothing))
+        Next
+        pump.EndInvoke(running)
+        If failure IsNot Nothing Then Throw New InvalidOperationException("The UI step failed", failure)
+        Return messages
+    End Function
+
+    ''' <summary>Waits for a message box on any thread, clicks its button and gives its message.</summary>
+    Public Function Answer(ByVal button As String, Optional ByVal failed As Func(Of Boolean) = Nothing) As String
+        Dim box As Form = Nothing
+        WaitFor(Function()
+                    box = Application.OpenForms.Cast(Of Form).ToArray.FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm" AndAlso f.Visible)
+                    Return box IsNot Nothing OrElse (failed IsNot Nothing AndAlso failed())
+                End Function)
+        If box Is Nothing Then Return Nothing
+        Dim message As String = CStr(box.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+        box.Invoke(New MethodInvoker(Sub() CType(box.Controls.Cast(Of Control).First(Function(c) c.Text = button), Button).PerformClick()))
+        WaitFor(Function() Not box.Visible)
+        Return message
+    End Function
+
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
+        Dim deadline As Date = Now.AddSeconds(seconds)
+        Do Until condition()
+            If Now > deadline Then Throw New TimeoutException("The program did not get there in time")
+            Thread.Sleep(50)
+        Loop
+    End Sub
+
+    ''' <summary>Calls an event handler that the form keeps private, as its control would.</summary>
+    Public Sub Raise(ByVal target As Object, ByVal handler As String, ByVal e As EventArgs)
+        target.GetType.GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {target, e})
+    End Sub
+
+End Module
