@@ -238,7 +238,8 @@ Public Class ListControls
                 Dim matches() As DataRow, s1 As String
                 Dim m As Integer
 
-                matches = s.Select("SongArtist = '" & EscapeFilter(ArtistToFind) & "'", "SongAlbum")
+                ' With a genre chosen, only the artist's albums in that genre are listed.
+                matches = s.Select("SongArtist = '" & EscapeFilter(ArtistToFind) & "'" & If(GenreSort, " and SongGenre = '" & EscapeFilter(CurrentGenre) & "'", ""), "SongAlbum")
                 AlbumList(0) = "All"
                 Dim lastitem As String = ""
 
@@ -252,8 +253,7 @@ Public Class ListControls
                 Next
 
                 ' When GenreSort is False, Level 0 makes RefillList match the artist across all
-                ' genres instead of only within CurrentGenre. The album list built above is never
-                ' filtered by genre.
+                ' genres instead of only within CurrentGenre.
                 If GenreSort = False Then
                     Level = 0
                 End If

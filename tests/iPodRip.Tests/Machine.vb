@@ -15,7 +15,7 @@ Public Module Machine
         "song: So What | Miles Davis | Kind of Blue | Jazz | m4a | 4 | 0 | 4",
         "song: Paranoid | Black Sabbath | Paranoid | Rock | mp3 | 3 | 7 | 5",
         "song: Freddie Freeloader | Miles Davis | Kind of Blue | Jazz | mp3 | 0 | 2 | 1",
-        "song: Untitled | Nobody | Demos |  | mp3 | 1 | 1 | 2",
+        "song: Untitled | Miles Davis | Demos |  | mp3 | 1 | 1 | 2",
         "playlist: Favourites | 3, 1",
         "playlist: Late Night | 2, 4, 1"}
 

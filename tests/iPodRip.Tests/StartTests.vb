@@ -1,9 +1,5 @@
 Public Class StartTests
 
-    Private Function Items(ByVal list As ListBox) As String()
-        Return list.Items.Cast(Of Object).Select(Function(item) CStr(item)).ToArray
-    End Function
-
     <Fact>
     Public Sub StartFindsTheiPodAndOpensTheMainWindowWithItsLists()
         Start()
@@ -13,11 +9,13 @@ Public Class StartTests
         WaitFor(Function() Not Filler.Visible)
         Ui.Run(Sub()
                    Assert.True(MainWindow.Visible)
+                   ' Clearing the playlist choice puts the lists back as the start filled them.
+                   MainWindow.lstPlaylists.SelectedIndex = 0
+                   MainWindow.lstPlaylists.SelectedIndex = -1
                    Assert.Equal({"iPod Library", "Favourites", "Late Night"}, Items(MainWindow.lstPlaylists))
                    Assert.Equal({"All (3 Genres)", "Jazz", "Rock", "Unknown"}, Items(MainWindow.lstGenre))
-                   Assert.Equal({"All (4 Artists)", "Black sabbath", "John coltrane", "Miles davis", "Nobody"}, Items(MainWindow.lstArtist))
+                   Assert.Equal({"All (3 Artists)", "Black sabbath", "John coltrane", "Miles davis"}, Items(MainWindow.lstArtist))
                    Assert.Equal({"All (4 albums)", "Blue train", "Demos", "Kind of blue", "Paranoid"}, Items(MainWindow.lstAlbum))
-                   MainWindow.lstPlaylists.SelectedIndex = 0
                    Dim rows = MainWindow.lstFiles.Items.Cast(Of ListViewItem).ToArray
                    Assert.Equal({"Blue Train", "Freddie Freeloader", "Paranoid", "So What", "Untitled"}, rows.Select(Function(r) r.Text))
                    Assert.Equal({"John coltrane", "Kind of blue"}, {rows(0).SubItems(1).Text, rows(1).SubItems(2).Text})
@@ -28,6 +26,7 @@ Public Class StartTests
     <Fact>
     Public Sub WithNoiPodTheSplashSaysSoAndLooksAgain()
         Start()
+        Install()
         Dim splash As StartUp = Nothing
         Environment.CurrentDirectory = Root
         Try

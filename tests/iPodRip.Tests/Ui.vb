@@ -66,6 +66,14 @@ Public Module Ui
         Loop
     End Sub
 
+    Public Function Items(ByVal list As ListBox) As String()
+        Return list.Items.Cast(Of Object).Select(Function(item) CStr(item)).ToArray
+    End Function
+
+    Public Function Tracks() As String()
+        Return MainWindow.lstFiles.Items.Cast(Of ListViewItem).Select(Function(row) row.Text).ToArray
+    End Function
+
     ''' <summary>Calls an event handler that the form keeps private, as its control would.</summary>
     Public Sub Raise(ByVal target As Object, ByVal handler As String, ByVal e As EventArgs)
         target.GetType.GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {target, e})
