@@ -39,7 +39,7 @@ Public Module Ui
         For Each button As String In buttons
             messages.Add(Answer(button, Function() failure IsNot Nothing))
         Next
-        pump.EndInvoke(running)
+        If Not running.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The UI step did not end")
         If failure IsNot Nothing Then Throw New InvalidOperationException("The UI step failed", failure)
         Return messages
     End Function
