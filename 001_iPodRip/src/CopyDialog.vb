@@ -67,6 +67,8 @@ Public Class CopyDialog
         NoiTunes = False
         i = 0
         ReDim iTunesAddArray(5, SelectedIndexs.GetUpperBound(0))
+        ' Each import reports only its own errors.
+        ReDim NoFile(0), CopyError(0), ImportError(0)
         ' CopyCancel is checked only between songs, so a cancel lets the current copy finish.
         While CopyCancel = False And i <= SelectedIndexs.GetUpperBound(0)
             Selected = SelectedIndexs(i)
