@@ -11,9 +11,10 @@ Public Module Ui
 
     Private pump As Control
 
-    ''' <summary>Runs a step on the UI thread, clicks the named button of each message box that
-    ''' shows meanwhile, and gives their messages.</summary>
-    Public Function Run(ByVal action As Action, ByVal ParamArray buttons() As String) As List(Of String)
+    ''' <summary>Runs a step on the UI thread and, while it runs, does each of the steps after it
+    ''' in turn: a String clicks that button of the next message box, a Button is pressed once it
+    ''' shows, and an Action runs on the UI thread. Gives the message boxes' messages.</summary>
+    Public Function Run(ByVal action As Action, ByVal ParamArray steps() As Object) As List(Of String)
         If pump Is Nothing Then
             Dim ready As New ManualResetEvent(False)
             Dim thread As New Thread(Sub()
@@ -36,10 +37,19 @@ Public Module Ui
                                                                              End Try
                                                                          End Sub))
         Dim messages As New List(Of String)
-        For Each button As String In buttons
-            messages.Add(Answer(button, Function() failure IsNot Nothing))
+        For Each [step] As Object In steps
+            If TypeOf [step] Is String Then
+                messages.Add(Answer([step], Function() failure IsNot Nothing))
+            ElseIf TypeOf [step] Is Button Then
+                Dim button As Button = [step]
+                WaitFor(Function() button.Visible)
+                Dim click As IAsyncResult = button.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
+                WaitFor(Function() click.IsCompleted OrElse MessageBoxShown() IsNot Nothing)
+            Else
+                pump.Invoke([step])
+            End If
         Next
-        If Not running.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The UI step did not end")
+        If Not running.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The UI step did not end; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).ToArray.Where(Function(f) f.Visible).Select(Function(f) f.GetType.Name & " " & f.Text)))
         If failure IsNot Nothing Then Throw New InvalidOperationException("The UI step failed", failure)
         Return messages
     End Function
@@ -48,7 +58,7 @@ Public Module Ui
     Public Function Answer(ByVal button As String, Optional ByVal failed As Func(Of Boolean) = Nothing) As String
         Dim box As Form = Nothing
         WaitFor(Function()
-                    box = Application.OpenForms.Cast(Of Form).ToArray.FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm" AndAlso f.Visible)
+                    box = MessageBoxShown()
                     Return box IsNot Nothing OrElse (failed IsNot Nothing AndAlso failed())
                 End Function)
         If box Is Nothing Then Return Nothing
@@ -56,6 +66,10 @@ Public Module Ui
         box.Invoke(New MethodInvoker(Sub() CType(box.Controls.Cast(Of Control).First(Function(c) c.Text = button), Button).PerformClick()))
         WaitFor(Function() Not box.Visible)
         Return message
+    End Function
+
+    Private Function MessageBoxShown() As Form
+        Return Application.OpenForms.Cast(Of Form).ToArray.FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm" AndAlso f.Visible)
     End Function
 
     Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 20)
