@@ -49,7 +49,10 @@ Public Module Ui
                 pump.Invoke([step])
             End If
         Next
-        If Not running.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The UI step did not end; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).ToArray.Where(Function(f) f.Visible).Select(Function(f) f.GetType.Name & " " & f.Text)))
+        If Not running.AsyncWaitHandle.WaitOne(TimeSpan.FromMinutes(1)) Then
+            Dim shown = Application.OpenForms.Cast(Of Form).ToArray.Where(Function(f) f.Visible).Select(Function(f) f.GetType.Name)
+            Throw New TimeoutException("The UI step did not end; shown: " & String.Join(", ", shown))
+        End If
         If failure IsNot Nothing Then Throw New InvalidOperationException("The UI step failed", failure)
         Return messages
     End Function
