@@ -65,7 +65,9 @@ Public Class MainScreen
         ListControl.FillGenre()
         ListControl.FillArtist()
         ListControl.FillAlbum()
+        ' Messages are handled meanwhile, as showing the dialog may wait on this thread.
         Do Until Filler.Visible
+            Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
         Filler.Timer1.Enabled = False
