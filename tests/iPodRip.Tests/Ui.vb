@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Runtime.InteropServices
 Imports System.Threading
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -11,11 +12,25 @@ Public Module Ui
 
     Private pump As Control
 
+    <DllImport("libX11")>
+    Private Function XOpenDisplay(ByVal name As IntPtr) As IntPtr
+    End Function
+
+    <DllImport("libX11")>
+    Private Function XCloseDisplay(ByVal display As IntPtr) As Integer
+    End Function
+
     ''' <summary>Runs a step on the UI thread and, while it runs, does each of the steps after it
     ''' in turn: a String clicks that button of the next message box, a Button is pressed once it
     ''' shows, and an Action runs on the UI thread. Gives the message boxes' messages.</summary>
     Public Function Run(ByVal action As Action, ByVal ParamArray steps() As Object) As List(Of String)
         If pump Is Nothing Then
+            ' A new Xvfb can refuse the first connections, and WinForms does not try again.
+            WaitFor(Function()
+                        Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+                        If display <> IntPtr.Zero Then XCloseDisplay(display)
+                        Return display <> IntPtr.Zero
+                    End Function)
             Dim ready As New ManualResetEvent(False)
             Dim thread As New Thread(Sub()
                                          pump = New Control
@@ -26,7 +41,7 @@ Public Module Ui
             thread.IsBackground = True
             thread.SetApartmentState(ApartmentState.STA)
             thread.Start()
-            ready.WaitOne()
+            If Not ready.WaitOne(TimeSpan.FromSeconds(30)) Then Throw New TimeoutException("No UI thread")
         End If
         Dim failure As Exception = Nothing
         Dim running As IAsyncResult = pump.BeginInvoke(New MethodInvoker(Sub()
