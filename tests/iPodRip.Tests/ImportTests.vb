@@ -16,8 +16,7 @@ Public Class ImportTests
         Ui.Run(Sub()
                    MainWindow.Reloadprefs()
                    PrefWindow.PrepareForm()
-                   MainWindow.lstPlaylists.SelectedIndex = 0
-                   MainWindow.lstPlaylists.SelectedIndex = -1
+                   ShowLibrary()
                    MainWindow.lstPlaylists.SelectedIndex = playlist
                End Sub)
     End Sub

@@ -57,4 +57,11 @@ Public Module Machine
                End Sub)
     End Sub
 
+    ''' <summary>On the UI thread: the full library in the track list and the filters cleared, as
+    ''' the start fills them. The second choice fires whichever playlist was chosen before.</summary>
+    Public Sub ShowLibrary()
+        MainWindow.lstPlaylists.SelectedIndex = 0
+        MainWindow.lstPlaylists.SelectedIndex = -1
+    End Sub
+
 End Module

@@ -11,8 +11,7 @@ Public Class PlaybackTests
                    If MainWindow.cmdPause.Visible Then MainWindow.cmdPause.PerformClick()
                    MainWindow.cmdPlay.PerformClick()
                    MainWindow.cmdPause.PerformClick()
-                   MainWindow.lstPlaylists.SelectedIndex = 0
-                   MainWindow.lstPlaylists.SelectedIndex = -1
+                   ShowLibrary()
                    MainWindow.lstFiles.SelectedIndices.Clear()
                    If row >= 0 Then MainWindow.lstFiles.Items(row).Selected = True
                End Sub)

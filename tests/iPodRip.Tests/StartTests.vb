@@ -9,9 +9,7 @@ Public Class StartTests
         WaitFor(Function() Not Filler.Visible)
         Ui.Run(Sub()
                    Assert.True(MainWindow.Visible)
-                   ' Clearing the playlist choice puts the lists back as the start filled them.
-                   MainWindow.lstPlaylists.SelectedIndex = 0
-                   MainWindow.lstPlaylists.SelectedIndex = -1
+                   ShowLibrary()
                    Assert.Equal({"iPod Library", "Favourites", "Late Night"}, Items(MainWindow.lstPlaylists))
                    Assert.Equal({"All (3 Genres)", "Jazz", "Rock", "Unknown"}, Items(MainWindow.lstGenre))
                    Assert.Equal({"All (3 Artists)", "Black sabbath", "John coltrane", "Miles davis"}, Items(MainWindow.lstArtist))
