@@ -75,10 +75,11 @@ Namespace iTunesLib
         ''' already there gives its track.</summary>
         Public Function AddFile(ByVal file As String) As IITOperationStatus
             If Not IO.File.Exists(file) Then Throw New FileNotFoundException("iTunes cannot add a missing file", file)
+            Dim location As String = Path.GetFullPath(file)
             Dim allTracks As List(Of IITTrack) = If(library, Me).Tracks
-            Dim track As IITTrack = allTracks.Find(Function(t) t.Location = Path.GetFullPath(file))
+            Dim track As IITTrack = allTracks.Find(Function(t) t.Location = location)
             If track Is Nothing Then
-                track = New IITTrack With {.Location = Path.GetFullPath(file), .Name = Path.GetFileNameWithoutExtension(file)}
+                track = New IITTrack With {.Location = location, .Name = Path.GetFileNameWithoutExtension(file)}
                 allTracks.Add(track)
             End If
             If library IsNot Nothing Then AddTrack(track)
