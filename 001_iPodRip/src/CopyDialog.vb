@@ -364,7 +364,8 @@ Public Class CopyDialog
                     ReDim Preserve NoFile(NoFile.GetUpperBound(0) + 1)
                     NoFile(NoFile.GetUpperBound(0)) = iTunesSongName
                 End Try
-            Else
+            ElseIf OnExists = 0 Then
+                ' Overwrite (0); with Skip File (1) the file that is there stays as it is.
                 'make mah new cupy, overwite te orginul egen mutuhereec pah-lese hmm
 
                 Try

@@ -112,6 +112,24 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub AFileAlreadyThereIsSkippedOrCopiedOverAsSaved()
+        Prepare(-1)
+        Dim copy As String = Music & "/John coltrane/Blue train/100.mp3"
+        For Each exists As Integer In {1, 0}
+            Directory.CreateDirectory(Path.GetDirectoryName(copy))
+            File.WriteAllText(copy, "changed by hand")
+            Ui.Run(Sub()
+                       PrefWindow.cmbExists.SelectedIndex = exists
+                       Raise(PrefWindow, "cmdOk_Click", EventArgs.Empty)
+                       MainWindow.lstFiles.Items(0).Selected = True
+                       MainWindow.cmdImport.PerformClick()
+                   End Sub)
+            WaitForTheCopy()
+            Assert.Equal(exists = 1, File.ReadAllText(copy) = "changed by hand")
+        Next
+    End Sub
+
+    <Fact>
     Public Sub PreferencesAreSavedUsedAtOnceAndKeptOnCancel()
         Prepare(-1)
         Dim desktopTunes As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\iPodRip Tunes"
