@@ -61,6 +61,8 @@ Public Class MainScreen
     ''' </summary>
     Public Sub LoadPrefs()
         Reloadprefs()
+        ' PrepareForm reads the five saved choices, name import among them, into force.
+        PrefWindow.PrepareForm()
         FillList()
         ListControl.FillGenre()
         ListControl.FillArtist()

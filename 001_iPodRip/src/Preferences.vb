@@ -122,8 +122,8 @@ Public Class Preferences
 
 
         Try
-            ' While this is True the optOther handler skips the folder browser, so restoring a
-            ' saved Other choice does not prompt the user.
+            ' While this is True the optOther handler skips the folder browser and chkNames does
+            ' not warn, so restoring the saved choices does not prompt the user.
             Formloading = True
             srpref = New StreamReader(Path)
 
@@ -163,6 +163,7 @@ Public Class Preferences
                 NameImport = True
             Else : NameImport = False
             End If
+            chkNames.Checked = NameImport
 
         Catch ex As Exception
             MsgBox("There was an error whilst attempting to load your preferences, you may wish to check that they are correct")
@@ -178,7 +179,8 @@ Public Class Preferences
 
     Private Sub chkNames_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNames.CheckedChanged
         If chkNames.Checked = True Then
-            MsgBox("This is an advanced option, please check the help file if you have not used this option before")
+            ' A saved choice restored by PrepareForm does not warn.
+            If Formloading = False Then MsgBox("This is an advanced option, please check the help file if you have not used this option before")
             NameImport = True
         Else
             NameImport = False

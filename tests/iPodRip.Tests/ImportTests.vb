@@ -130,6 +130,26 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub NameImportSavedIsInForceFromTheStartAndShownWithoutTheWarning()
+        Prepare(-1)
+        File.AppendAllText(Documents & "/iPodRip/preffile.txt", "1" & vbLf)
+        ' The start as the main window's Load runs it; a warning would hold this step.
+        Ui.Run(Sub()
+                   Call New Threading.Thread(AddressOf MainWindow.showfiller).Start()
+                   MainWindow.LoadPrefs()
+                   Assert.True(PrefWindow.chkNames.Checked)
+               End Sub)
+        ' The Loading dialog's thread gives the main window back once its ShowDialog ends.
+        WaitFor(Function() MainWindow.Enabled)
+        Ui.Run(Sub()
+                   MainWindow.lstFiles.Items(2).Selected = True
+                   MainWindow.cmdImport.PerformClick()
+               End Sub)
+        WaitForTheCopy()
+        Assert.Equal("Paranoid", InLibrary("/Black sabbath/Paranoid/102.mp3").Name)
+    End Sub
+
+    <Fact>
     Public Sub PreferencesAreSavedUsedAtOnceAndKeptOnCancel()
         Prepare(-1)
         Dim desktopTunes As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\iPodRip Tunes"
