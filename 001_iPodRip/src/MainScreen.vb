@@ -325,7 +325,8 @@ Public Class MainScreen
         End If
     End Sub
     Public Sub ChangeArtist()
-        ' Entry 0 keeps the genre filter when one is set, and otherwise resets everything.
+        ' Entry 0 keeps the genre filter when one is set, and otherwise resets everything. With no
+        ' entry chosen (-1, as after a playlist choice refills the list) nothing changes.
         If lstArtist.SelectedIndex = 0 Then
             If CurrentGenre <> Nothing Then
                 ListControl.ReFillArtist(CurrentGenre)
@@ -337,15 +338,15 @@ Public Class MainScreen
                 Level = 0
                 CurrentGenre = Nothing
             End If
-        Else
+        ElseIf lstArtist.SelectedIndex > 0 Then
             ListControl.ReFillAlbum(2, ArtistList(lstArtist.SelectedIndex))
             Changed = True
             Current = CStr(-1)
         End If
     End Sub
     Public Sub ChangeAlbum()
-        ' Entry 0 of the album list does nothing.
-        If lstAlbum.SelectedIndex <> 0 Then
+        ' Entry 0 of the album list does nothing, and neither does no entry (-1).
+        If lstAlbum.SelectedIndex > 0 Then
             Dim ind As Integer
             ind = lstAlbum.SelectedIndices(0)
             ListControl.RefillList(3, AlbumList(ind))

@@ -46,6 +46,19 @@ Public Class BrowseTests
                    Assert.Equal({"Paranoid", "Blue Train"}, Tracks)
                    MainWindow.lstPlaylists.SelectedIndex = 0
                    Assert.Equal({"Blue Train", "Freddie Freeloader", "Paranoid", "So What", "Untitled"}, Tracks)
+
+                   ' Leaving a playlist refills the artist and album lists, so the artist or album
+                   ' clicked has no entry left (-1): the handlers' threads then change nothing, and
+                   ' the whole library shows.
+                   MainWindow.lstPlaylists.SelectedIndex = 1
+                   MainWindow.lstArtist.SelectedIndex = 1
+                   MainWindow.lstPlaylists.SelectedIndex = 1
+                   MainWindow.lstAlbum.SelectedIndex = 1
+                   MainWindow.FillThread.Join()
+                   Assert.Equal({-1, -1}, {MainWindow.lstArtist.SelectedIndex, MainWindow.lstAlbum.SelectedIndex})
+                   MainWindow.ChangeArtist()
+                   MainWindow.ChangeAlbum()
+                   Assert.Equal(5, Tracks.Length)
                End Sub)
     End Sub
 
