@@ -90,9 +90,12 @@ Public Class CopyDialog
             NoiTunes = True
         End Try
 
-        lblCount.Text = "Now updating iTunes"
-        lblName.Text = ""
-        ProgressBar1.Visible = False
+        ' The dialog's controls belong to the UI thread, so they are changed there.
+        Invoke(New DiHandler(Sub()
+                                 lblCount.Text = "Now updating iTunes"
+                                 lblName.Text = ""
+                                 ProgressBar1.Visible = False
+                             End Sub))
         If Not NoiTunes Then
             iTunes.iTunesObj = New iTunesLib.iTunesAppClass
             iTunes.iTunesObj.BrowserWindow.Minimized = True
@@ -172,7 +175,7 @@ Public Class CopyDialog
 
         End Try
 
-        iTunes.iTunesObj.Quit()
+        If Not NoiTunes Then iTunes.iTunesObj.Quit()
         iTunes = Nothing
         PList = False
         ' The forms belong to the UI thread, so they are shown and hidden there.
@@ -251,8 +254,8 @@ Public Class CopyDialog
                 MsgBox(temps(0).Item("SongEncoding").ToString)
         End Select
 
-        ' CInt throws on an empty or non-numeric field, and the catch in DoCopying then ends the
-        ' import.
+        ' CInt throws on an empty or non-numeric field; DBReader writes both as numbers for every
+        ' song that the track list shows.
         iTunesSongRating = CInt(temps(0).Item("SongStarRating").ToString)
         iTunesSongPlayCount = CInt(temps(0).Item("SongPlayCount").ToString)
         ' A play count of 0 is stored as 1.
@@ -382,12 +385,16 @@ Public Class CopyDialog
                 End Try
             End If
 
-            iTunesAddArray(0, i) = ImportedPath
-            iTunesAddArray(1, i) = iTunesSongName
+            ' Only a song whose file is there, copied or kept, is queued for iTunes; a column left
+            ' empty is passed over.
+            If File.Exists(ImportedPath) Then
+                iTunesAddArray(0, i) = ImportedPath
+                iTunesAddArray(1, i) = iTunesSongName
 
-            iTunesAddArray(2, i) = iTunesSongPlayCount
-            iTunesAddArray(3, i) = iTunesSongRating
-            iTunesAddArray(4, i) = iTunesSongDBID
+                iTunesAddArray(2, i) = iTunesSongPlayCount
+                iTunesAddArray(3, i) = iTunesSongRating
+                iTunesAddArray(4, i) = iTunesSongDBID
+            End If
         Catch oops As Exception
             ReDim Preserve CopyError(CopyError.GetUpperBound(0) + 1)
             CopyError(CopyError.GetUpperBound(0)) = iTunesSongName
@@ -401,7 +408,7 @@ Public Class CopyDialog
         Dim TrackIntegerHack As Integer
 
         For TrackIntegerHack = 0 To iTunesAddArray.GetUpperBound(1)
-            If Not NoiTunes Then
+            If Not NoiTunes And iTunesAddArray(0, TrackIntegerHack) IsNot Nothing Then
                 If PList = False Then
                     If iTunes.iTunesObj.BrowserWindow.Minimized = False Then
                         iTunes.iTunesObj.BrowserWindow.Minimized = True
@@ -467,6 +474,8 @@ Public Class CopyDialog
             Dim PTest As Integer
 
             For PTest = 0 To ListArray.GetUpperBound(0)
+                ' A song not copied in this run adds nothing, not the track before it.
+                PlayTrack = Nothing
 
                 ' Playlist entries are SongDBIDs, matched to copied columns through row 4 by
                 ' FindTrack.

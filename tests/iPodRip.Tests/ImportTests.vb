@@ -101,6 +101,25 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub AMissingSongLeavesTheOthersToGoIntoiTunesAndThePlaylists()
+        Prepare(-1)
+        Dim before As Integer = iTunesAppClass.Playlists.Count
+        Dim song As String = iPodFolder & "/E:/iPod_Control/Music/F00/T004.mp3"
+        File.Move(song, song & ".away")
+        Try
+            Ui.Run(Sub() MainWindow.cmdImportAll.PerformClick())
+            Answer("OK")
+            WaitForTheCopy()
+        Finally
+            File.Move(song & ".away", song)
+        End Try
+        ' Freddie Freeloader (103) is in no playlist, and no other track stands in its place.
+        Dim made = iTunesAppClass.Playlists.Skip(before).ToArray
+        Assert.Equal({"/John coltrane/Blue train/100.mp3", "/Miles davis/Kind of blue/101.m4a", "/Black sabbath/Paranoid/102.mp3", "/Miles davis/Demos/104.mp3"}, Files(made(0)))
+        Assert.Equal({"/Miles davis/Kind of blue/101.m4a", "/John coltrane/Blue train/100.mp3"}, Files(made(2)))
+    End Sub
+
+    <Fact>
     Public Sub CancelStopsTheCopyBeforeTheNextSong()
         Prepare(-1)
         Ui.Run(Sub()
