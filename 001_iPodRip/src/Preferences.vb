@@ -52,7 +52,10 @@ Public Class Preferences
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             PutPath = FolderBrowserDialog1.SelectedPath
             txtPutPath.Text = FolderBrowserDialog1.SelectedPath
+            ' The folder is already chosen, so checking Other does not open the browser again.
+            Formloading = True
             optOther.Checked = True
+            Formloading = False
         End If
     End Sub
 

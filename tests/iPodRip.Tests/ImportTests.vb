@@ -191,6 +191,17 @@ Public Class ImportTests
                    Assert.True(PrefWindow.optDesktop.Checked And PrefWindow.optImportAll.Checked)
                    Assert.Equal(1, PrefWindow.cmbExists.SelectedIndex)
                End Sub)
+
+        ' Change takes the folder that the browser gives and checks Other without a second browser.
+        Dim other As String = Path.GetFullPath(Root & "/other")
+        Directory.CreateDirectory(other)
+        Dim browserOK As Button = CType(GetType(CommonDialog).GetField("form", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(PrefWindow.FolderBrowserDialog1), Form).Controls.Cast(Of Control).First(Function(c) c.Text = "OK")
+        Ui.Run(Sub()
+                   PrefWindow.FolderBrowserDialog1.SelectedPath = other
+                   Raise(PrefWindow, "cmdChange_Click", EventArgs.Empty)
+               End Sub, browserOK)
+        Assert.Equal(other, PutPath)
+        Assert.True(PrefWindow.optOther.Checked)
     End Sub
 
 End Class
