@@ -5,6 +5,12 @@ Partial Class MainScreen
 #Region "Windows Form Designer generated code "
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
     End Sub
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer

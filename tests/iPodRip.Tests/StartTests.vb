@@ -22,6 +22,16 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TheMainWindowReleasesWhatItHoldsWhenDisposed()
+        Start()
+        Ui.Run(Sub()
+                   Dim window As New MainScreen
+                   window.Dispose()
+                   Assert.True(window.IsDisposed)
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub WithNoiPodTheSplashSaysSoAndLooksAgain()
         Start()
         Install()
