@@ -580,6 +580,7 @@ Public Class DBReader
             listCount = listCount + 1
             Findmhyp()
         Loop Until StopNow = True
+        Reader.Close()
     End Sub
     Public ReadOnly Property CurrentSong() As Song
         Get

@@ -18,9 +18,11 @@ Public Class ImportData
 
         stream = New FileStream(tempFile, FileMode.Create)
 
-        Save(stream)
-
-        stream.Close()
+        Try
+            Save(stream)
+        Finally
+            stream.Close()
+        End Try
 
         fi.CopyTo(filename, True)
         fi.Delete()

@@ -32,7 +32,8 @@ Public Class Internet
             CurrentWedgeVersion = result.Substring(intIndex + 10, 3)
             stream.Close()
 
-            If CurrentWedgeVersion <> ver Then
+            ' A response without the marker gives no version, so no notice.
+            If intIndex >= 0 And CurrentWedgeVersion <> ver Then
                 MsgBox("A newer version of iPodRip is now available" & Chr(13) & _
                 "Go to http://www.thevalvalix.com to download")
             End If

@@ -78,7 +78,8 @@ Public Class StartUp
         Else
             MsgBox("Welcome to iPodRip for windows")
         End If
-        Me.DialogResult = Windows.Forms.DialogResult.OK
+        ' This runs on its own thread, and the splash belongs to the UI thread.
+        Invoke(New MethodInvoker(Sub() Me.DialogResult = Windows.Forms.DialogResult.OK))
     End Sub
     Public Sub ShowKill()
         Select Case Kill.ShowDialog
