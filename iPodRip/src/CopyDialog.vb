@@ -21,7 +21,7 @@ Public Class CopyDialog
     ''' i is the position in SelectedIndexs and the column in iTunesAddArray; j is the SongID being
     ''' copied.
     ''' </summary>
-    Private i, Selected, j, Temp As Integer
+    Private i, Selected, j As Integer
     Private iTunes, iTunesPlist As Object
     Private NoiTunes As Boolean
     ''' <summary>
@@ -29,7 +29,7 @@ Public Class CopyDialog
     ''' column per selected song.
     ''' </summary>
     Private iTunesAddArray(5, 2) As Object
-    Private TrackInteger As Integer
+    Private TrackColumn As Integer
     Public Event Displaycomplete()
     Public CancelThread, CopyThread, DisplayThread As Threading.Thread
 
@@ -85,7 +85,7 @@ Public Class CopyDialog
         'copy completed either due to normal operation, oo user cancel
         Try
             iTunes = New iTunesLoader
-        Catch Nope As Exception
+        Catch ex As Exception
             MsgBox("Songs will not be imported into iTunes", , "Unable to load iTunes")
             NoiTunes = True
         End Try
@@ -114,10 +114,10 @@ Public Class CopyDialog
             If CopyCancel = False And ImportAll = True And Level < 1 Then
                 AddPlaylists()
             End If
-        Catch NoFn As Exception
+        Catch ex As Exception
             'some error throwing happened
         End Try
-        Dim Fal As Integer
+        Dim ErrorIndex As Integer
         SaveFile_Path = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Example Soft\iPodRip\iPodRip_Debug.txt"
 
         If Not File.Exists(SaveFile_Path) Then
@@ -131,10 +131,10 @@ Public Class CopyDialog
         ' If a list cannot be read, its section is written empty and the remaining sections still
         ' follow.
         Try
-            For Fal = 0 To NoFile.GetUpperBound(0)
-                SaveFile.WriteLine(NoFile(Fal))
+            For ErrorIndex = 0 To NoFile.GetUpperBound(0)
+                SaveFile.WriteLine(NoFile(ErrorIndex))
             Next
-        Catch ders As Exception
+        Catch ex As Exception
 
         End Try
 
@@ -143,20 +143,20 @@ Public Class CopyDialog
         SaveFile.WriteLine("<FILE COPY ERRORS>")
 
         Try
-            For Fal = 0 To CopyError.GetUpperBound(0)
-                SaveFile.WriteLine(CopyError(Fal))
+            For ErrorIndex = 0 To CopyError.GetUpperBound(0)
+                SaveFile.WriteLine(CopyError(ErrorIndex))
             Next
-        Catch From As Exception
+        Catch ex As Exception
 
         End Try
         SaveFile.WriteLine("</FILE COPY ERRORS>")
         SaveFile.WriteLine()
         SaveFile.WriteLine("<IMPORT ERRORS>")
         Try
-            For Fal = 0 To ImportError.GetUpperBound(0)
-                SaveFile.WriteLine(ImportError(Fal))
+            For ErrorIndex = 0 To ImportError.GetUpperBound(0)
+                SaveFile.WriteLine(ImportError(ErrorIndex))
             Next
-        Catch Jargon As Exception
+        Catch ex As Exception
 
         End Try
 
@@ -171,7 +171,7 @@ Public Class CopyDialog
                 MsgBox("Some errors occured in the importing process," & _
                        vbCr & "To see a list of affected songs see the file located at:" & vbCr & "c:\program files\Example Soft\ipodrip\ipodrip_debug.txt")
             End If
-        Catch GoBehindMe As Exception
+        Catch ex As Exception
 
         End Try
 
@@ -223,7 +223,6 @@ Public Class CopyDialog
     Public Sub CopyFiles(ByVal Index As Integer)
         Dim temps() As DataRow
         Dim OriginalPath As String
-        Dim FileName As String
         Dim iTunesArtist As String
         Dim iTunesAlbum As String
         Dim iTunesSongDBID As String
@@ -320,13 +319,13 @@ Public Class CopyDialog
             'artist directory not there
             Try
                 Directory.CreateDirectory(PutPath & "\" & iTunesArtist)
-            Catch Pooop As Exception
+            Catch ex As Exception
                 Directory.CreateDirectory(PutPath & "\" & "Unknown Artist")
                 iTunesArtist = "Unknown Artist"
             End Try
             Try
                 Directory.CreateDirectory(PutPath & "\" & iTunesArtist & "\" & iTunesAlbum)
-            Catch Noop As Exception
+            Catch ex As Exception
 
                 Directory.CreateDirectory(PutPath & "\" & iTunesArtist & "\Unknown Album")
                 iTunesAlbum = "Unknown Album"
@@ -338,15 +337,13 @@ Public Class CopyDialog
                 'look up album
                 Try
                     Directory.CreateDirectory(PutPath & "\" & iTunesArtist & "\" & iTunesAlbum)
-                Catch FleshGod As Exception
+                Catch ex As Exception
 
                     Directory.CreateDirectory(PutPath & "\" & iTunesArtist & "\Unknown Album")
                     iTunesAlbum = "Unknown Album"
                 End Try
             End If
         End If
-
-        Dim FileExists As Boolean
 
         Try
 
@@ -356,29 +353,23 @@ Public Class CopyDialog
             ' collide.
             ImportedPath = PutPath & "\" & iTunesArtist & "\" & iTunesAlbum & "\" & temps(0).Item("SongDBID").ToString & Extension
 
-            FileExists = False
-
             If Not File.Exists(ImportedPath) Then
-                'make mah neew cupy, no longer chipped, now fine as fresh
                 Try
                     File.Copy(OriginalPath, ImportedPath)
-                    FileExists = True
-                Catch EpicBarf As Exception
+                Catch ex As Exception
                     ReDim Preserve NoFile(NoFile.GetUpperBound(0) + 1)
                     NoFile(NoFile.GetUpperBound(0)) = iTunesSongName
                 End Try
             ElseIf OnExists = 0 Then
                 ' Overwrite (0); with Skip File (1) the file that is there stays as it is.
-                'make mah new cupy, overwite te orginul egen mutuhereec pah-lese hmm
 
                 Try
                     File.Copy(OriginalPath, ImportedPath, True)
-                    FileExists = True
-                Catch EatCrowdKako As Exception
-                    'Dat's wrong....
+                Catch ex As Exception
+                    ' The overwrite failed, so the copy is tried once more.
                     Try
                         File.Copy(Drive & iTunesSongPath, ImportedPath)
-                    Catch AmericanDAFT As Exception
+                    Catch retryEx As Exception
                         ReDim Preserve NoFile(NoFile.GetUpperBound(0) + 1)
                         NoFile(NoFile.GetUpperBound(0)) = iTunesSongName
                     End Try
@@ -395,7 +386,7 @@ Public Class CopyDialog
                 iTunesAddArray(3, i) = iTunesSongRating
                 iTunesAddArray(4, i) = iTunesSongDBID
             End If
-        Catch oops As Exception
+        Catch ex As Exception
             ReDim Preserve CopyError(CopyError.GetUpperBound(0) + 1)
             CopyError(CopyError.GetUpperBound(0)) = iTunesSongName
         End Try
@@ -405,39 +396,39 @@ Public Class CopyDialog
     Private Sub AddToiTunes()
         Dim Track As Object
         Dim iPodTrack As Object
-        Dim TrackIntegerHack As Integer
+        Dim Column As Integer
 
-        For TrackIntegerHack = 0 To iTunesAddArray.GetUpperBound(1)
-            If Not NoiTunes And iTunesAddArray(0, TrackIntegerHack) IsNot Nothing Then
+        For Column = 0 To iTunesAddArray.GetUpperBound(1)
+            If Not NoiTunes And iTunesAddArray(0, Column) IsNot Nothing Then
                 If PList = False Then
                     If iTunes.iTunesObj.BrowserWindow.Minimized = False Then
                         iTunes.iTunesObj.BrowserWindow.Minimized = True
                     End If
 
-                    Track = iTunes.iTunesObj.LibraryPlaylist.AddFile(iTunesAddArray(0, TrackIntegerHack))
+                    Track = iTunes.iTunesObj.LibraryPlaylist.AddFile(iTunesAddArray(0, Column))
                     ' The AddFile result holds the added tracks, and its collection starts at 1.
                     iPodTrack = Track.tracks.item(1)
                     If NameImport = True Then
-                        iPodTrack.name = iTunesAddArray(1, TrackIntegerHack)
+                        iPodTrack.name = iTunesAddArray(1, Column)
                     End If
-                    iPodTrack.playedcount = iTunesAddArray(2, TrackIntegerHack)
-                    iPodTrack.rating = iTunesAddArray(3, TrackIntegerHack)
+                    iPodTrack.playedcount = iTunesAddArray(2, Column)
+                    iPodTrack.rating = iTunesAddArray(3, Column)
                     ' Only library mode fills row 5, and AddPlaylists looks tracks up there by
                     ' column.
-                    iTunesAddArray(5, TrackIntegerHack) = iPodTrack
+                    iTunesAddArray(5, Column) = iPodTrack
                     iPodTrack = Nothing
                 Else
                     If iTunes.iTunesObj.BrowserWindow.Minimized = False Then
                         iTunes.iTunesObj.BrowserWindow.Minimized = True
                     End If
-                    Track = iTunesPlist.addfile(iTunesAddArray(0, TrackIntegerHack))
+                    Track = iTunesPlist.addfile(iTunesAddArray(0, Column))
                     iPodTrack = Track.tracks.item(1)
                     If NameImport = True Then
-                        iPodTrack.name = iTunesAddArray(1, TrackIntegerHack)
+                        iPodTrack.name = iTunesAddArray(1, Column)
                     End If
-                    iPodTrack.playedcount = iTunesAddArray(2, TrackIntegerHack)
+                    iPodTrack.playedcount = iTunesAddArray(2, Column)
 
-                    iPodTrack.rating = iTunesAddArray(3, TrackIntegerHack)
+                    iPodTrack.rating = iTunesAddArray(3, Column)
                     iPodTrack = Nothing
                 End If
             End If
@@ -448,16 +439,8 @@ Public Class CopyDialog
         Dim Track As Object
         Dim PlayTrack As Object
         Dim temps() As DataRow
-        Dim FoundArtist As Boolean
-        Dim OriginalPath As String
-        Dim FileName As String
         Dim iTunesArtist As String
         Dim iTunesAlbum As String
-        Dim iTunesSongDBID As String
-        Dim iTunesSongPath As String
-        Dim iTunesSongName As String
-        Dim iTunesSongRating As Integer
-        Dim iTunesSongPlayCount As Integer
         Dim Extension As String
 
         Dim UseDataTable As DataTable
@@ -471,21 +454,21 @@ Public Class CopyDialog
         While i <= PlayListNames.GetUpperBound(0)
             ListArray = PlayLists(i)
             iTunesPlist = iTunes.iTunesObj.CreatePlaylist(PlayListNames(i))
-            Dim PTest As Integer
+            Dim Entry As Integer
 
-            For PTest = 0 To ListArray.GetUpperBound(0)
+            For Entry = 0 To ListArray.GetUpperBound(0)
                 ' A song not copied in this run adds nothing, not the track before it.
                 PlayTrack = Nothing
 
                 ' Playlist entries are SongDBIDs, matched to copied columns through row 4 by
                 ' FindTrack.
-                temps = UseDataTable.Select("SongDBID = '" & ListArray(PTest) & "'")
+                temps = UseDataTable.Select("SongDBID = '" & ListArray(Entry) & "'")
                 iTunesArtist = temps(0).Item("SongArtist").ToString()
                 iTunesAlbum = temps(0).Item("SongAlbum").ToString()
                 ImportedPath = PutPath & "\" & iTunesArtist & "\" & iTunesAlbum & "\" & temps(0).Item("SongDBID").ToString & Extension
-                FindTrack(CInt(ListArray(PTest)))
-                If Not TrackInteger = -1 Then
-                    PlayTrack = iTunesAddArray(5, TrackInteger)
+                FindTrack(CInt(ListArray(Entry)))
+                If Not TrackColumn = -1 Then
+                    PlayTrack = iTunesAddArray(5, TrackColumn)
                 End If
 
                 If iTunes.iTunesObj.BrowserWindow.Minimized = False Then
@@ -517,19 +500,19 @@ Public Class CopyDialog
     End Function
 
     ''' <summary>
-    ''' Sets TrackInteger to the first column whose row 4 equals SongDBID, or -1 when there is none.
+    ''' Sets TrackColumn to the first column whose row 4 equals SongDBID, or -1 when there is none.
     ''' </summary>
     Private Sub FindTrack(ByVal SongDBID As Integer)
-        Dim itest As Integer
-        TrackInteger = -1
-        For itest = 0 To iTunesAddArray.GetUpperBound(1)
+        Dim Column As Integer
+        TrackColumn = -1
+        For Column = 0 To iTunesAddArray.GetUpperBound(1)
 
-            If iTunesAddArray(4, itest) = SongDBID Then
-                TrackInteger = itest
+            If iTunesAddArray(4, Column) = SongDBID Then
+                TrackColumn = Column
                 Exit Sub
             End If
         Next
-        TrackInteger = -1
+        TrackColumn = -1
     End Sub
 
 End Class
