@@ -48,9 +48,8 @@ Public Class MainScreen
         Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\iPodRip\preffile.txt"
         Dim myreader As New System.IO.StreamReader(path)
         GlobalVariables.PutPath = myreader.ReadLine
-        Dim temp As String
         ' The second line must still be read so that the next two lines go into the right fields.
-        temp = myreader.ReadLine
+        myreader.ReadLine()
         DoubleClickAction = CType(myreader.ReadLine, Integer)
         GlobalVariables.OnExists = CType(myreader.ReadLine, Integer)
         myreader.Close()
@@ -357,7 +356,7 @@ Public Class MainScreen
     Public Sub showfiller()
         Filler.ShowDialog()
     End Sub
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub MainScreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The Filler dialog runs on its own thread so it stays up while LoadPrefs runs.
         HelpFiller = New Threading.Thread(AddressOf showfiller)
         HelpFiller.Start()
@@ -416,7 +415,7 @@ Public Class MainScreen
         PrefWindow.Visible = True
         Me.Enabled = False
     End Sub
-    Private Sub lstFiles_DoubleClick1(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstFiles.DoubleClick
+    Private Sub lstFiles_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstFiles.DoubleClick
         ImportAll = False
         Select Case DoubleClickAction
             Case 1 'Import Selected
@@ -561,7 +560,7 @@ Public Class MainScreen
     End Sub
 
     Private Sub lstPlaylists_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstPlaylists.SelectedIndexChanged
-        Dim Flipper As Boolean
+        Dim AlternateColour As Boolean
         Dim uiTable As DataTable
         uiTable = GlobalVariables.myDS.Tables(1)
         If lstPlaylists.SelectedIndex > 0 Then
@@ -569,8 +568,6 @@ Public Class MainScreen
             Dim TrackRows() As DataRow
             lstFiles.Update()
             lstFiles.Items.Clear()
-            Dim SongIndex As Integer
-            SongIndex = 0
             ' A playlist is an array of SongDBID values. An ID with no row throws at TrackRows(0),
             ' and the Catch skips that track.
             ListArray = CType(PlayLists(lstPlaylists.SelectedIndex), String())
@@ -578,8 +575,8 @@ Public Class MainScreen
             For i = 0 To ListArray.Length - 1
                 Try
                     TrackRows = uiTable.Select("SongDBID = '" & ListArray(i) & "'")
-                    If Flipper Then
-                        Flipper = False
+                    If AlternateColour Then
+                        AlternateColour = False
                         Dim Details(3) As String
                         Details(0) = TrackRows(0)("SongName").ToString
                         Details(1) = TrackRows(0)("SongArtist").ToString
@@ -588,7 +585,7 @@ Public Class MainScreen
                         Dim lvi As ListViewItem = New ListViewItem(Details, -1, Color.Empty, Color.White, Nothing)
                         GlobalVariables.MainWindow.lstFiles.Items.Add(lvi)
                     Else
-                        Flipper = True
+                        AlternateColour = True
                         Dim Details(3) As String
                         Details(0) = TrackRows(0)("SongName").ToString
                         Details(1) = TrackRows(0)("SongArtist").ToString
@@ -597,10 +594,8 @@ Public Class MainScreen
                         Dim lvi As ListViewItem = New ListViewItem(Details, -1, Color.Empty, Color.FromArgb(230, 255, 255), Nothing)
                         GlobalVariables.MainWindow.lstFiles.Items.Add(lvi)
                     End If
-                    SongIndex = SongIndex + 1
                 Catch ex As Exception
                 End Try
-                SongIndex = 0
             Next
             lstFiles.EndUpdate()
 

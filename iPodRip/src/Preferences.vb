@@ -12,26 +12,22 @@ Public Class Preferences
 
     Private Sub optDesktop_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optDesktop.CheckedChanged
         If optDesktop.Checked = True Then
-            If optDesktop.Checked = True Then
-                ' The Desktop choice always points at this subfolder, which is created the first
-                ' time it is needed.
-                PutPath = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\iPodRip Tunes"
-                If Not Directory.Exists(PutPath) Then
-                    Directory.CreateDirectory(PutPath)
-                End If
-                txtPutPath.Text = PutPath
-                GeneralPath = 1
+            ' The Desktop choice always points at this subfolder, which is created the first
+            ' time it is needed.
+            PutPath = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\iPodRip Tunes"
+            If Not Directory.Exists(PutPath) Then
+                Directory.CreateDirectory(PutPath)
             End If
+            txtPutPath.Text = PutPath
+            GeneralPath = 1
         End If
     End Sub
 
     Private Sub optMusic_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMusic.CheckedChanged
         If optMusic.Checked = True Then
-            If optMusic.Checked = True Then
-                PutPath = Environment.GetFolderPath(Environment.SpecialFolder.MyMusic)
-                txtPutPath.Text = PutPath
-                GeneralPath = 2
-            End If
+            PutPath = Environment.GetFolderPath(Environment.SpecialFolder.MyMusic)
+            txtPutPath.Text = PutPath
+            GeneralPath = 2
         End If
     End Sub
 
@@ -108,7 +104,7 @@ Public Class Preferences
         End If
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbExists.SelectedIndexChanged
+    Private Sub cmbExists_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbExists.SelectedIndexChanged
         ExistsAction = cmbExists.SelectedIndex
     End Sub
 

@@ -81,7 +81,7 @@ Public Class PlaybackTests
         Install()
         Ui.Run(Sub()
                    MainWindow.Reloadprefs()
-                   Raise(MainWindow, "lstFiles_DoubleClick1", EventArgs.Empty)
+                   Raise(MainWindow, "lstFiles_DoubleClick", EventArgs.Empty)
                End Sub)
         Assert.Equal({3}, Marked)
         Assert.Equal(4000, MainWindow.AxPlayer.GetEndTime)
