@@ -27,7 +27,6 @@ Public Class DBReader
     Private Finished As Boolean
     Private EndCheck As Integer
     Private Encoding As String
-    Private otherone As UInt32
     Private StarRating As Integer
     Private PlayCount As Integer
     Private StopNow As Boolean
@@ -520,10 +519,9 @@ Public Class DBReader
     End Function
 
     Private Sub ReadData()
-        Dim Mhodcount As Integer
-        Dim blah As Integer
+        Dim FieldNumber As Integer
 
-        Mhodcount = 0
+        FieldNumber = 0
         If FirstRun = False Then
 
         Else
@@ -536,19 +534,18 @@ Public Class DBReader
             FirstRun = False
         End If
 
-        Dim blah2 As Byte
-        ' Reads 4-byte fields, apart from step 7. TrackID is at offset 12, the rating byte at 27,
+        ' Reads 4-byte fields, apart from field 7. TrackID is at offset 12, the rating byte at 27,
         ' and PlayCount at 76.
         Do
-            Mhodcount = Mhodcount + 1
+            FieldNumber = FieldNumber + 1
 
-            Select Case Mhodcount
+            Select Case FieldNumber
                 Case 4
                     TrackID = Reader.ReadInt32
                 Case 7
-                    blah = Reader.ReadInt16
+                    Reader.ReadInt16()
 
-                    blah2 = Reader.ReadByte
+                    Reader.ReadByte()
                     StarRating = Reader.ReadByte
                     ' Ratings from 1 to 9 are multiplied by 20, so 3 becomes 60. Values of 10 and
                     ' above are kept as read.
@@ -560,7 +557,7 @@ Public Class DBReader
 
                     Exit Do
                 Case Else
-                    blah = Reader.ReadInt32
+                    Reader.ReadInt32()
             End Select
         Loop
 

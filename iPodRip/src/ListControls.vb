@@ -198,16 +198,16 @@ Public Class ListControls
 
     End Sub
 
-    Sub ReFillAlbum(ByVal UpDate As Integer, ByVal Search As String)
+    Sub ReFillAlbum(ByVal Type As Integer, ByVal Search As String)
 
         ReDim AlbumList(0)
         AlbumList(0) = "All"
 
         Dim n As Integer
 
-        ' UpDate 1 treats Search as a genre and 2 treats it as an artist. Any other value leaves
+        ' Type 1 treats Search as a genre and 2 treats it as an artist. Any other value leaves
         ' just the All header with a count of 0 and does not touch the song list.
-        Select Case UpDate
+        Select Case Type
             Case 1
 
                 Dim s As DataTable = myDS.Tables(1)
@@ -309,10 +309,10 @@ Public Class ListControls
                         arr(3) = (matches(p)("SongID").ToString)
 
                         ' Instantiate the ListViewItem using the array of strings
-                        Dim engineerItem As New ListViewItem(arr, -1, Empty, White, Nothing)
+                        Dim songItem As New ListViewItem(arr, -1, Empty, White, Nothing)
 
-                        ' Add the engineerItem to the ListViewItem collection
-                        MainWindow.lstFiles.Items.Add(engineerItem)
+                        ' Add the songItem to the ListViewItem collection
+                        MainWindow.lstFiles.Items.Add(songItem)
                     Else
                         noColor = True
                         ' Instantiate the array of strings that holds the song name,
@@ -324,10 +324,10 @@ Public Class ListControls
                         arr(3) = (matches(p)("SongID").ToString)
 
                         ' Instantiate the ListViewItem using the array of strings
-                        Dim engineerItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
+                        Dim songItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
 
-                        ' Add the engineerItem to the ListViewItem collection
-                        MainWindow.lstFiles.Items.Add(engineerItem)
+                        ' Add the songItem to the ListViewItem collection
+                        MainWindow.lstFiles.Items.Add(songItem)
                     End If
                 Next
                 ' Later artist and album choices read these values to stay within this genre.
@@ -351,10 +351,10 @@ Public Class ListControls
                             arr(3) = (matches(p)("SongID").ToString)
 
                             ' Instantiate the ListViewItem using the array of strings
-                            Dim engineerItem As New ListViewItem(arr, -1, Empty, White, Nothing)
+                            Dim songItem As New ListViewItem(arr, -1, Empty, White, Nothing)
 
-                            ' Add the engineerItem to the ListViewItem collection
-                            MainWindow.lstFiles.Items.Add(engineerItem)
+                            ' Add the songItem to the ListViewItem collection
+                            MainWindow.lstFiles.Items.Add(songItem)
                         Else
                             noColor = True
                             ' Instantiate the array of strings that holds the song name,
@@ -366,10 +366,10 @@ Public Class ListControls
                             arr(3) = (matches(p)("SongID").ToString)
 
                             ' Instantiate the ListViewItem using the array of strings
-                            Dim engineerItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
+                            Dim songItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
 
-                            ' Add the engineerItem to the ListViewItem collection
-                            MainWindow.lstFiles.Items.Add(engineerItem)
+                            ' Add the songItem to the ListViewItem collection
+                            MainWindow.lstFiles.Items.Add(songItem)
                         End If
                     Next
                 Else
@@ -387,10 +387,10 @@ Public Class ListControls
                             arr(3) = (matches(p)("SongID").ToString)
 
                             ' Instantiate the ListViewItem using the array of strings
-                            Dim engineerItem As New ListViewItem(arr, -1, Empty, White, Nothing)
+                            Dim songItem As New ListViewItem(arr, -1, Empty, White, Nothing)
 
-                            ' Add the engineerItem to the ListViewItem collection
-                            MainWindow.lstFiles.Items.Add(engineerItem)
+                            ' Add the songItem to the ListViewItem collection
+                            MainWindow.lstFiles.Items.Add(songItem)
                         Else
                             noColor = True
                             ' Instantiate the array of strings that holds the song name,
@@ -402,10 +402,10 @@ Public Class ListControls
                             arr(3) = (matches(p)("SongID").ToString)
 
                             ' Instantiate the ListViewItem using the array of strings
-                            Dim engineerItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
+                            Dim songItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
 
-                            ' Add the engineerItem to the ListViewItem collection
-                            MainWindow.lstFiles.Items.Add(engineerItem)
+                            ' Add the songItem to the ListViewItem collection
+                            MainWindow.lstFiles.Items.Add(songItem)
                         End If
                     Next
                 End If
@@ -432,10 +432,10 @@ Public Class ListControls
                             arr(3) = (matches(p)("SongID").ToString)
 
                             ' Instantiate the ListViewItem using the array of strings
-                            Dim engineerItem As New ListViewItem(arr, -1, Empty, White, Nothing)
+                            Dim songItem As New ListViewItem(arr, -1, Empty, White, Nothing)
 
-                            ' Add the engineerItem to the ListViewItem collection
-                            MainWindow.lstFiles.Items.Add(engineerItem)
+                            ' Add the songItem to the ListViewItem collection
+                            MainWindow.lstFiles.Items.Add(songItem)
                         Else
                             noColor = True
                             ' Instantiate the array of strings that holds the song name,
@@ -447,10 +447,10 @@ Public Class ListControls
                             arr(3) = (matches(p)("SongID").ToString)
 
                             ' Instantiate the ListViewItem using the array of strings
-                            Dim engineerItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
+                            Dim songItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
 
-                            ' Add the engineerItem to the ListViewItem collection
-                            MainWindow.lstFiles.Items.Add(engineerItem)
+                            ' Add the songItem to the ListViewItem collection
+                            MainWindow.lstFiles.Items.Add(songItem)
                         End If
                     Next
                 Else
@@ -470,10 +470,10 @@ Public Class ListControls
                                 arr(3) = (matches(p)("SongID").ToString)
 
                                 ' Instantiate the ListViewItem using the array of strings
-                                Dim engineerItem As New ListViewItem(arr, -1, Empty, White, Nothing)
+                                Dim songItem As New ListViewItem(arr, -1, Empty, White, Nothing)
 
-                                ' Add the engineerItem to the ListViewItem collection
-                                MainWindow.lstFiles.Items.Add(engineerItem)
+                                ' Add the songItem to the ListViewItem collection
+                                MainWindow.lstFiles.Items.Add(songItem)
                             Else
                                 noColor = True
 
@@ -486,10 +486,10 @@ Public Class ListControls
                                 arr(3) = (matches(p)("SongID").ToString)
 
                                 ' Instantiate the ListViewItem using the array of strings
-                                Dim engineerItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
+                                Dim songItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
 
-                                ' Add the engineerItem to the ListViewItem collection
-                                MainWindow.lstFiles.Items.Add(engineerItem)
+                                ' Add the songItem to the ListViewItem collection
+                                MainWindow.lstFiles.Items.Add(songItem)
                             End If
                         Next
                     Else
@@ -519,10 +519,10 @@ Public Class ListControls
                                 arr(3) = (matches(p)("SongID").ToString)
 
                                 ' Instantiate the ListViewItem using the array of strings
-                                Dim engineerItem As New ListViewItem(arr, -1, Empty, White, Nothing)
+                                Dim songItem As New ListViewItem(arr, -1, Empty, White, Nothing)
 
-                                ' Add the engineerItem to the ListViewItem collection
-                                MainWindow.lstFiles.Items.Add(engineerItem)
+                                ' Add the songItem to the ListViewItem collection
+                                MainWindow.lstFiles.Items.Add(songItem)
                             Else
 
                                 noColor = True
@@ -535,10 +535,10 @@ Public Class ListControls
                                 arr(3) = (matches(p)("SongID").ToString)
 
                                 ' Instantiate the ListViewItem using the array of strings
-                                Dim engineerItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
+                                Dim songItem As New ListViewItem(arr, -1, Empty, FromArgb(230, 255, 255), Nothing)
 
-                                ' Add the engineerItem to the ListViewItem collection
-                                MainWindow.lstFiles.Items.Add(engineerItem)
+                                ' Add the songItem to the ListViewItem collection
+                                MainWindow.lstFiles.Items.Add(songItem)
 
                             End If
                         Next
