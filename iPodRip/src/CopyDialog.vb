@@ -18,7 +18,7 @@ Public Class CopyDialog
     End Sub
 
     ''' <summary>
-    ''' i is the position in SelectedIndexs and the column in iTunesAddArray; j is the SongID being
+    ''' i is the position in SelectedSongIDs and the column in iTunesAddArray; j is the SongID being
     ''' copied.
     ''' </summary>
     Private i, Selected, j As Integer
@@ -66,12 +66,12 @@ Public Class CopyDialog
     Public Sub DoCopying()
         NoiTunes = False
         i = 0
-        ReDim iTunesAddArray(5, SelectedIndexs.GetUpperBound(0))
+        ReDim iTunesAddArray(5, SelectedSongIDs.GetUpperBound(0))
         ' Each import reports only its own errors.
         ReDim NoFile(0), CopyError(0), ImportError(0)
         ' CopyCancel is checked only between songs, so a cancel lets the current copy finish.
-        While CopyCancel = False And i <= SelectedIndexs.GetUpperBound(0)
-            Selected = SelectedIndexs(i)
+        While CopyCancel = False And i <= SelectedSongIDs.GetUpperBound(0)
+            Selected = SelectedSongIDs(i)
             j = Selected
             ' Join waits only until the update is queued with BeginInvoke; DisHandler reads i and
             ' j later, on the UI thread.
@@ -210,14 +210,14 @@ Public Class CopyDialog
         Timer1.Enabled = False
         ' The maximum is the song count, for example 5 for upper bound 4, replacing the value set
         ' in Load.
-        ProgressBar1.Maximum = SelectedIndexs.GetUpperBound(0) + 1
+        ProgressBar1.Maximum = SelectedSongIDs.GetUpperBound(0) + 1
         ChooseThreads(1)
     End Sub
 
     Private Sub CopyDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Selected = 0
         CopyCancel = False
-        ProgressBar1.Maximum = SelectedIndexs.GetUpperBound(0)
+        ProgressBar1.Maximum = SelectedSongIDs.GetUpperBound(0)
     End Sub
 
     Public Sub CopyFiles(ByVal Index As Integer)

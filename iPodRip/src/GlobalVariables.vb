@@ -34,7 +34,7 @@ Module GlobalVariables
     Public Drive As String
     Public PutPath As String
 
-    Public SelectedIndexs() As Integer
+    Public SelectedSongIDs() As Integer
     Public CopyFileCount As Integer
     Public CopyCancel As Boolean
 

@@ -230,22 +230,21 @@ Public Class MainScreen
     Public Sub Import()
         PList = False
         If Not ImportAll Then
-            ' SelectedIndexs holds SongIDs, not list positions. With nothing selected, the ReDim
-            ' to -1 leaves it empty.
-            ReDim SelectedIndexs(Me.lstFiles.SelectedIndices.Count - 1)
+            ' With nothing selected, the ReDim to -1 leaves SelectedSongIDs empty.
+            ReDim SelectedSongIDs(Me.lstFiles.SelectedIndices.Count - 1)
             GlobalVariables.CopyFileCount = lstFiles.SelectedIndices.Count
             Dim count As Integer
             For count = 0 To Me.lstFiles.SelectedIndices.Count - 1
                 Dim SelectedItem As Integer
                 SelectedItem = Me.lstFiles.SelectedIndices(count)
-                SelectedIndexs(count) = CInt(Me.lstFiles.Items(SelectedItem).SubItems(3).Text)
+                SelectedSongIDs(count) = CInt(Me.lstFiles.Items(SelectedItem).SubItems(3).Text)
             Next
         Else 'Import All selected
-            ReDim SelectedIndexs(lstFiles.Items.Count - 1)
+            ReDim SelectedSongIDs(lstFiles.Items.Count - 1)
             CopyFileCount = lstFiles.Items.Count
             Dim temp As Integer
             For temp = 0 To lstFiles.Items.Count - 1
-                SelectedIndexs(temp) = CInt(lstFiles.Items(temp).SubItems(3).Text)
+                SelectedSongIDs(temp) = CInt(lstFiles.Items(temp).SubItems(3).Text)
             Next
             ' Index 0 of lstPlaylists is the full library, so only a real playlist is offered as a
             ' playlist import.
