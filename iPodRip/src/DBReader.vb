@@ -76,7 +76,7 @@ Public Class DBReader
             Try
                 temp4 = ChrW(Reader.ReadByte)
             Catch
-                Call ChrW(Reader.ReadByte)
+                Reader.ReadByte()
             End Try
             Full = temp1 & temp2 & temp3 & temp4
         Loop Until Full = "mhod"
@@ -121,7 +121,7 @@ Public Class DBReader
             Try
                 temp4 = ChrW(Reader.ReadByte)
             Catch
-                Call ChrW(Reader.ReadByte)
+                Reader.ReadByte()
             End Try
             Full = temp1 & temp2 & temp3 & temp4
         Loop Until Full = "mhip" Or Full = "mhyp"
@@ -140,7 +140,7 @@ Public Class DBReader
                 Try
                     temp4 = ChrW(Reader.ReadByte)
                 Catch
-                    Call ChrW(Reader.ReadByte)
+                    Reader.ReadByte()
                 End Try
                 Full = temp1 & temp2 & temp3 & temp4
             Loop Until Full = "mhyp"
