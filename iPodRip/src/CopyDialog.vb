@@ -82,7 +82,7 @@ Public Class CopyDialog
             CopyFiles(Selected)
             i = i + 1
         End While
-        'copy completed either due to normal operation, oo user cancel
+        'copy completed either due to normal operation, or user cancel
         Try
             iTunes = New iTunesLoader
         Catch ex As Exception
