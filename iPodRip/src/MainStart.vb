@@ -98,6 +98,10 @@ Public Class MainStart
                     "http://www.northwindsoft.example")
 
         End Try
+
+        ' The serial dialog lives for the whole run and owns the message box that it shows; left
+        ' to the finalizer, its disposal lays it out after its fonts are gone and ends the process.
+        GlobalVariables.SerialForm.Dispose()
     End Sub
 
 End Class
